@@ -124,7 +124,7 @@ Public Class clsCodifica4096
         ' The test comes after the body, so 0 encodes as "00" rather than "". Remainders are
         ' prepended, so the most significant digit comes first: 4097 = 1*4096 + 1 gives "0101".
         Do
-            QuozInt = CLng(Int(Quoz / UB4096))
+            QuozInt = Quoz \ UB4096
             ProdQuozInt = QuozInt * UB4096
             DecResto = Quoz - ProdQuozInt
             Quoz = QuozInt
@@ -182,7 +182,7 @@ Public Class clsCodifica4096
         Quoz = DecValue
         ' The test comes first, so 0 yields "" rather than "0".
         Do Until Quoz = 0
-            QuozInt = Fix(Quoz / 2)
+            QuozInt = Quoz \ 2
             Resto = LTrim$(Str$(Quoz - QuozInt * 2))
             DecBin = Resto & DecBin$
             Quoz = QuozInt
@@ -197,11 +197,11 @@ Public Class clsCodifica4096
         Dim ULen As Integer
 
         ULen = Len(BinStr) ' Contiene la lunghezza da riconoscere
-        For ContDX = ULen To 1 Step -1
+        For ContDX = 1 To ULen
             ' Each character counts as its code minus 48, so only '0' and '1' act as binary
             ' digits. "101" gives 5.
             ValNume = Asc(Mid(BinStr, ContDX, 1)) - 48
-            BinDec = BinDec + (ValNume * 2 ^ (ULen - ContDX))
+            BinDec = BinDec * 2UL + ValNume
         Next ContDX
 
     End Function

@@ -117,8 +117,8 @@ Public Class clsCodifica4096DEC
         ' The test comes after the body, so zero still yields "00". Digits are prepended most
         ' significant first, so 4097 gives "0101".
         Do
-            DecResto = CULng(Quoz - UB4096 * Fix(Quoz / UB4096))
-            Quoz = Fix(Quoz / UB4096)
+            DecResto = CULng(Quoz Mod UB4096)
+            Quoz = (Quoz - DecResto) / UB4096
             n10n4096 = D4096Ary(DecResto + 1) & n10n4096
 
         Loop Until Quoz = 0
@@ -131,16 +131,13 @@ Public Class clsCodifica4096DEC
         Dim OrdCif4096 As Decimal
         Dim LenD4096Value As Decimal
         Dim ContDX2 As Decimal
-        Dim Valori4050 As Decimal
 
         LenD4096Value = Len(D4096Value)
         For ContDX2 = 1D To LenD4096Value Step 2D
             SomPar4096 = Mid(D4096Value, ContDX2, 2)
             OrdCif4096 = Get4096Index(SomPar4096) - 1D
-            ' The weight is 4096 raised to the number of pairs to the right. In "0101" that is
-            ' 4096 and then 1.
-            Valori4050 = 4096D ^ (LenD4096Value / 2D - ((ContDX2 + 1D) / 2D))
-            n4096n10 = n4096n10 + (OrdCif4096 * Valori4050)
+            ' Each pair shifts the pairs before it one place left. In "0101" that is 1 * 4096 + 1.
+            n4096n10 = n4096n10 * 4096D + OrdCif4096
         Next ContDX2
 
     End Function
@@ -170,7 +167,7 @@ Public Class clsCodifica4096DEC
         Quoz = DecValue
         ' 0 yields "" rather than "0".
         Do Until Quoz = 0D
-            QuozInt = Fix(Quoz / 2D)
+            QuozInt = (Quoz - Quoz Mod 2D) / 2D
             Resto = LTrim$(Str$(Quoz - QuozInt * 2D))
             DecBin = Resto & DecBin$
             Quoz = QuozInt
@@ -185,10 +182,10 @@ Public Class clsCodifica4096DEC
         Dim ULen As Integer
 
         ULen = Len(BinStr) ' Contiene la lunghezza da riconoscere
-        For ContDX = ULen To 1 Step -1
+        For ContDX = 1 To ULen
             ' Characters other than '0' and '1' still add their code minus 48.
             ValNume = Asc(Mid(BinStr, ContDX, 1)) - 48
-            BinDec = BinDec + (ValNume * 2 ^ (ULen - ContDX))
+            BinDec = BinDec * 2D + ValNume
         Next ContDX
 
     End Function
