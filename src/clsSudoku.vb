@@ -39,7 +39,7 @@ Public Class clsSudoku
             ' resumes from its previous value instead of restarting at 1.
             If gbMatriceSudoku(ilRiga, ilColonna) >= 0 Then 'è diversa da quella passata
                 ilTentativo = gbMatriceSudoku(ilRiga, ilColonna) + 1
-                If IsValid(ilTentativo, ilRiga, ilColonna) Then
+                If ilTentativo <= 9 And IsValid(ilTentativo, ilRiga, ilColonna) Then
                     gbMatriceSudoku(ilRiga, ilColonna) = ilTentativo
 
                     ' Moving past column 8 wraps to the next row, and moving past row 8 means
@@ -54,19 +54,25 @@ Public Class clsSudoku
                     End If
                 Else
                     ' provo tutti i simbolii
-                    If ilTentativo = 9 Then
+                    If ilTentativo >= 9 Then
+                        ' The cell starts again from 1 when the search comes forward to it.
+                        gbMatriceSudoku(ilRiga, ilColonna) = 0
                         ' Backing up from column 0 lands on column 8 of the row above.
-                        ilColonna -= 1
-                        If ilColonna = -1 Then
-                            ilRiga -= 1
-                            ilColonna = 8
-                            ' Backing up past (0,0) means no value fits anywhere, so there is no
-                            ' solution.
-                            If ilRiga = -1 Then
-                                Return False
+                        ' Given cells are passed over on the way back.
+                        Do
+                            ilColonna -= 1
+                            If ilColonna = -1 Then
+                                ilRiga -= 1
+                                ilColonna = 8
+                                ' Backing up past (0,0) means no value fits anywhere, so there is no
+                                ' solution.
+                                If ilRiga = -1 Then
+                                    Return False
+                                End If
                             End If
-                        End If
-
+                        Loop While gbMatriceSudoku(ilRiga, ilColonna) < 0
+                    Else
+                        gbMatriceSudoku(ilRiga, ilColonna) = ilTentativo
                     End If
 
                 End If

@@ -55,3 +55,44 @@ Public Class PassoIndietroTests
         Assert.False(passi.EsisteSpazio())
     End Sub
 End Class
+
+Public Class SudokuSolverTests
+    Private Function Griglia(righe As String) As clsSudoku
+        Dim sudoku As New clsSudoku
+        Dim celle = righe.Replace(" ", "").Replace("/", "")
+        For i = 0 To 80
+            If celle(i) <> "."c Then sudoku(i \ 9, i Mod 9) = -Val(celle(i))
+        Next
+        Return sudoku
+    End Function
+
+    <Fact>
+    Public Sub SolvesPuzzleKeepingGivens()
+        Dim sudoku = Griglia("53..7.... / 6..195... / .98....6. / 8...6...3 / 4..8.3..1 / 7...2...6 / .6....28. / ...419..5 / ....8..79")
+        Dim soluzione = "534678912672195348198342567859761423426853791713924856961537284287419635345286179"
+        Assert.True(sudoku.TrovaSoluzione())
+        For i = 0 To 80
+            Assert.Equal(CInt(Val(soluzione(i))), Math.Abs(sudoku(i \ 9, i Mod 9)))
+        Next
+        Assert.Equal(-5, sudoku(0, 0))
+        Assert.Equal(4, sudoku(0, 2))
+        Assert.Equal(-9, sudoku(8, 8))
+    End Sub
+
+    <Fact>
+    Public Sub ImpossibleGridHasNoSolution()
+        Dim sudoku = Griglia("12345678. / ........9 / ......... / ......... / ......... / ......... / ......... / ......... / .........")
+        Assert.False(sudoku.TrovaSoluzione())
+    End Sub
+
+    <Fact>
+    Public Sub IsValidChecksRowColumnAndBox()
+        Dim sudoku = Griglia("5........ / ......... / ......... / ......... / ....3.... / ......... / ......... / ......... / .........")
+        Assert.False(sudoku.IsValid(5, 0, 8))
+        Assert.False(sudoku.IsValid(5, 8, 0))
+        Assert.False(sudoku.IsValid(5, 2, 2))
+        Assert.False(sudoku.IsValid(3, 3, 5))
+        Assert.True(sudoku.IsValid(5, 4, 4))
+        Assert.True(sudoku.IsValid(3, 2, 2))
+    End Sub
+End Class
