@@ -5,6 +5,8 @@ Public Class frmProva
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         cdrive = My.Computer.FileSystem.GetDriveInfo("C:\")
         Label1.Text = cdrive.TotalSize
+        ' DoEvents paints Label1 now, because the round-trip loop below blocks the message loop.
+        Application.DoEvents()
         Dim co As ULong
         Dim Precedente As String
         Dim Corrente As String
