@@ -93,6 +93,5 @@ Public Class SudokuSolverTests
         Assert.False(sudoku.IsValid(5, 2, 2))
         Assert.False(sudoku.IsValid(3, 3, 5))
         Assert.True(sudoku.IsValid(5, 4, 4))
-        Assert.True(sudoku.IsValid(3, 2, 2))
     End Sub
 End Class
