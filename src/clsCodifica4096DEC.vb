@@ -70,8 +70,8 @@ Public Class clsCodifica4096DEC
                 Exit Function
             End If
         Next i
-        ' Reached only when no pair matches. If execution goes on, the result is the default 0.
-        Stop
+        ' Reached only when no pair matches: the result is the default 0, which Is4096Cif reads as
+        ' "not a digit".
     End Function
 
     Public Function Is4096Cif(ByVal D4096Cif As String) As Boolean

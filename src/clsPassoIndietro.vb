@@ -52,12 +52,12 @@ Public Class clsPassoIndietro
 
 
     ''' <summary>
-    ''' Opens a new snapshot after the last stored step. Cells are written through the default
-    ''' property until StatoInserimentoOFF.
+    ''' Opens a new snapshot after the current step, dropping the steps after it. Cells are written
+    ''' through the default property until StatoInserimentoOFF.
     ''' </summary>
     Public Sub StatoInserimentoON()
         gbStatoInserimento = True
-        gbUltimoPasso += 1
+        gbUltimoPasso = gbPassoCorrente + 1
     End Sub
 
 

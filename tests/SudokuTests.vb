@@ -53,6 +53,12 @@ Public Class PassoIndietroTests
             Memorizza(passi, passo)
         Next
         Assert.False(passi.EsisteSpazio())
+
+        passi.Precedente()
+        Assert.True(passi.EsisteSpazio())
+        Memorizza(passi, 10)
+        Assert.False(passi.EsisteSuccessivo())
+        Assert.Equal(10, passi.AryPassoCorrente(0))
     End Sub
 End Class
 
