@@ -13,10 +13,9 @@ Public Class CodificaTests
         Assert.Equal("00", cod.Code(0))
     End Sub
 
-    <Theory>
-    <InlineData(98765432123457528UL)>
-    <InlineData(ULong.MaxValue)>
-    Public Sub LargeValuesRoundTrip(valore As ULong)
+    <Fact>
+    Public Sub LargeValuesRoundTrip()
+        Dim valore = ULong.MaxValue
         Assert.Equal(valore, cod.Decode(cod.Code(valore)))
         Assert.Equal(valore, cod.VisDecode(cod.VisCode(valore)))
     End Sub

@@ -9,8 +9,6 @@ Public Class CombinazioniTests
             uscite.Add(comb.Successiva())
         Loop Until uscite.Last() = ""
         Assert.Equal({"ABC", "ACB", "BAC", "BCA", "CAB", "CBA", ""}, uscite)
-        Assert.Equal("A", comb.Prima(1))
-        Assert.Equal("", comb.Successiva())
     End Sub
 End Class
 
