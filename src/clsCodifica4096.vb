@@ -140,8 +140,8 @@ Public Class clsCodifica4096
         Dim OrdCif4096 As ULong
         Dim LenD4096Value As ULong
         Dim ContDX2 As ULong
-        Dim i4050 As ULong
-        Dim Valori4050 As ULong
+        Dim Esponente4096 As ULong
+        Dim Peso4096 As ULong
 
         LenD4096Value = Len(D4096Value)
         For ContDX2 = 1 To LenD4096Value Step 2
@@ -149,9 +149,9 @@ Public Class clsCodifica4096
             OrdCif4096 = Get4096Index(SomPar4096) - 1
             ' This pair's power of 4096 is the number of pairs to its right. In "0101" the first
             ' pair weighs 4096 and the second weighs 1, giving 4097.
-            i4050 = LenD4096Value / 2 - ((ContDX2 + 1) / 2)
-            Valori4050 = 4096 ^ i4050
-            n4096n10 = n4096n10 + (OrdCif4096 * Valori4050)
+            Esponente4096 = LenD4096Value / 2 - ((ContDX2 + 1) / 2)
+            Peso4096 = 4096 ^ Esponente4096
+            n4096n10 = n4096n10 + (OrdCif4096 * Peso4096)
         Next ContDX2
 
     End Function
