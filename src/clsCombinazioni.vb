@@ -1,5 +1,3 @@
-Imports Microsoft.VisualBasic.ControlChars
-
 ''' <summary>
 ''' Produces the permutations of NumElem items in lexicographic order, written as letters where item
 ''' 0 is 'A'.
@@ -34,9 +32,6 @@ Public Class clsCombinazioni
     ''' </summary>
     Public Function Successiva() As String
 
-        Dim IsFatto1 As Boolean
-        Dim IsFatto2 As Boolean
-        Dim IsFatto3 As Boolean
         Dim Spostatore As Integer
         Dim IndMod As Integer
 
@@ -45,22 +40,19 @@ Public Class clsCombinazioni
         ' pivots at position 0 and yields "BAC".
         Do Until IndMod = -1
             copia = ary.Clone
-            IsFatto1 = ary(0, IndMod) < ary(0, IndMod + 1)
-            If IsFatto1 Then
+            If ary(0, IndMod) < ary(0, IndMod + 1) Then
                 OrdinaParteFinale(IndMod)
                 For i = IndMod To gNumElem - 1
                     ' Because the tail is sorted, this picks the smallest larger value. Row 1 of
                     ' copia marks it so the refill below skips it.
-                    IsFatto2 = copia(0, i) > ary(0, IndMod)
-                    If IsFatto2 Then
+                    If copia(0, i) > ary(0, IndMod) Then
                         ary(0, IndMod) = copia(0, i)
                         copia(1, i) = 1
                         Spostatore = IndMod + 1
                         ' Refills the positions after the pivot in ascending order, the smallest
                         ' arrangement of the remaining items.
                         For j = IndMod To gNumElem - 1
-                            IsFatto3 = copia(1, j) = 1
-                            If IsFatto3 Then
+                            If copia(1, j) = 1 Then
                                 copia(1, j) = 0
                             Else
                                 ary(0, Spostatore) = copia(0, j)
