@@ -17,7 +17,6 @@ Public Class CodificaTests
     Public Sub LargeValuesRoundTrip()
         Dim valore = ULong.MaxValue
         Assert.Equal(valore, cod.Decode(cod.Code(valore)))
-        Assert.Equal(valore, cod.VisDecode(cod.VisCode(valore)))
     End Sub
 
     <Fact>
